@@ -1,0 +1,24 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmNotify
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Timer1 As System.Timers.Timer
+    Friend WithEvents txtNOTIFY As System.Windows.Forms.Label
+    Friend WithEvents Timer2 As System.Timers.Timer
+    Friend WithEvents pbINFO As System.Windows.Forms.PictureBox
+    Friend WithEvents Timer3 As System.Timers.Timer
+End Class
