@@ -92,7 +92,7 @@ Public Class Settings
         ' Assumes a four-character extension: "webTIMER.exe" becomes "webTIMER.cfg", which is then
         ' moved under LocalApplicationData.
         configFileName = configFileName.Remove(configFileName.Length - 4, 4) & ".cfg"
-        configFileName = configFileName.Remove(0, configFileName.LastIndexOf("\") + 1)
+        configFileName = configFileName.Remove(0, configFileName.LastIndexOf(System.IO.Path.DirectorySeparatorChar) + 1)
         Dim path As String = System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
         If path.EndsWith("\") Then path.Remove(path.Length - 1, 1)
         configFileName = path & "\" & configFileName
@@ -122,7 +122,7 @@ Public Class Settings
             Dim p1 As Integer
             Dim p2 As Integer
             defaultCFG = System.Windows.Forms.Application.ExecutablePath
-            p1 = defaultCFG.LastIndexOf("\") + 1
+            p1 = defaultCFG.LastIndexOf(System.IO.Path.DirectorySeparatorChar) + 1
             p2 = defaultCFG.Length
             ' Default.cfg sits beside the executable and is read only when no user file exists.
             ' Dirty is set so the first Save writes a user copy.
