@@ -1,0 +1,103 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Every test runs in this one collection, one at a time: the tray context, its forms and the
+''' Settings singleton belong to the whole process.
+''' </summary>
+<CollectionDefinition("webTIMER")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramFiles)
+End Class
+
+''' <summary>
+''' Under the test host, Application.ExecutablePath is the host's own, so Settings reads Default.cfg
+''' beside it and XPstyle looks for its manifest there. Both are laid there for the run and taken
+''' away after it.
+''' </summary>
+Public Class ProgramFiles
+    Implements IDisposable
+
+    Public Shared ReadOnly HostDefaultCfg As String = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "Default.cfg")
+    Public Shared ReadOnly Manifest As String = Application.ExecutablePath & ".manifest"
+    Public Shared ReadOnly UserFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), Path.GetFileNameWithoutExtension(Application.ExecutablePath) & ".cfg")
+
+    Public Sub New()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Default.cfg"), HostDefaultCfg, True)
+        Call New XPstyle().WriteManifestIfMissing(Application.ExecutablePath)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        File.Delete(HostDefaultCfg)
+        File.Delete(Manifest)
+        File.Delete(UserFile)
+    End Sub
+End Class
+
+Public Module Program
+    ''' <summary>
+    ''' As a new start of the program: the next Settings.GetManager reads the files again.
+    ''' </summary>
+    Public Sub Restart()
+        GetType(Settings).GetField("asm", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' As a first start: no user file, so the program starts from Default.cfg with no alarms.
+    ''' </summary>
+    Public Sub StartFresh()
+        File.Delete(ProgramFiles.UserFile)
+        Restart()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the message loop until done answers True or the seconds run out; returns done's answer.
+    ''' </summary>
+    Public Function PumpUntil(ByVal done As Func(Of Boolean), Optional ByVal seconds As Double = 10) As Boolean
+        Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
+        While Not done() AndAlso DateTime.Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Return done()
+    End Function
+
+    ''' <summary>
+    ''' Calls a member that the program keeps private, as its own events and timers do.
+    ''' </summary>
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
+    End Function
+End Module
+
+''' <summary>
+''' Answers each InputBox (a plain Form with a text box and OK) that opens while it lives, in turn:
+''' types the next answer and presses OK. Asked records each box's title and suggested text.
+''' </summary>
+Public Class InputBoxAnswers
+    Implements IDisposable
+
+    Public ReadOnly Asked As New List(Of String)
+    Private ReadOnly answers As Queue(Of String)
+    Private WithEvents poll As New Timer With {.Interval = 50, .Enabled = True}
+
+    Public Sub New(ParamArray answers() As String)
+        Me.answers = New Queue(Of String)(answers)
+    End Sub
+
+    Private Sub poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles poll.Tick
+        For Each box As Form In Application.OpenForms
+            If box.GetType() Is GetType(Form) AndAlso box.Visible AndAlso answers.Count > 0 Then
+                Dim text As TextBox = box.Controls.OfType(Of TextBox)().Single()
+                Asked.Add(box.Text & ": " & text.Text)
+                text.Text = answers.Dequeue()
+                CType(box.AcceptButton, Button).PerformClick()
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        poll.Dispose()
+    End Sub
+End Class
