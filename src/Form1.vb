@@ -535,13 +535,13 @@ Partial Public Class Form1
         ' Suggests "Alarm" plus the current count as the name. An empty answer, including Cancel,
         ' adds nothing.
         Dim newAlarm As String = InputBox("Enter Alarm Name", "Alarm Name", "Alarm" + current.ToString)
-        If newAlarm = "" Then
-            Exit Sub
-        End If
 
 ' Re-prompts until the name matches no stored alarm, restarting the scan from alarm1 after each
 ' new answer.
 CheckAgain:
+        If newAlarm = "" Then
+            Exit Sub
+        End If
         num = 1
         While num <= current
             If appSET.GetValue("alarm" + num.ToString, "nm") = newAlarm Then
