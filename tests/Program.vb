@@ -51,6 +51,15 @@ Public Module Program
     End Sub
 
     ''' <summary>
+    ''' Opens the settings window as the tray context's ShowForm does.
+    ''' </summary>
+    Public Function OpenSettings() As Form1
+        Dim settingsWindow As New Form1
+        settingsWindow.Show()
+        Return settingsWindow
+    End Function
+
+    ''' <summary>
     ''' Runs the message loop until done answers True or the seconds run out; returns done's answer.
     ''' </summary>
     Public Function PumpUntil(ByVal done As Func(Of Boolean), Optional ByVal seconds As Double = 10) As Boolean
@@ -71,13 +80,16 @@ Public Module Program
 End Module
 
 ''' <summary>
-''' Answers each InputBox (a plain Form with a text box and OK) that opens while it lives, in turn:
-''' types the next answer and presses OK. Asked records each box's title and suggested text.
+''' Deals with each modal dialog that opens while it lives, as a user would. An InputBox (a plain
+''' Form with a text box and OK) gets the next answer typed in and OK pressed; any other dialog goes
+''' to Other, which closes it unless a test says otherwise. Seen records each dialog's title, with an
+''' InputBox's suggested text after a colon.
 ''' </summary>
-Public Class InputBoxAnswers
+Public Class Dialogs
     Implements IDisposable
 
-    Public ReadOnly Asked As New List(Of String)
+    Public ReadOnly Seen As New List(Of String)
+    Public Other As Action(Of Form) = Sub(box) box.Close()
     Private ReadOnly answers As Queue(Of String)
     Private WithEvents poll As New Timer With {.Interval = 50, .Enabled = True}
 
@@ -87,11 +99,16 @@ Public Class InputBoxAnswers
 
     Private Sub poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles poll.Tick
         For Each box As Form In Application.OpenForms
-            If box.GetType() Is GetType(Form) AndAlso box.Visible AndAlso answers.Count > 0 Then
-                Dim text As TextBox = box.Controls.OfType(Of TextBox)().Single()
-                Asked.Add(box.Text & ": " & text.Text)
-                text.Text = answers.Dequeue()
-                CType(box.AcceptButton, Button).PerformClick()
+            If box.Modal AndAlso box.Visible Then
+                If box.GetType() Is GetType(Form) Then
+                    Dim text As TextBox = box.Controls.OfType(Of TextBox)().Single()
+                    Seen.Add(box.Text & ": " & text.Text)
+                    text.Text = answers.Dequeue()
+                    CType(box.AcceptButton, Button).PerformClick()
+                Else
+                    Seen.Add(box.Text)
+                    Other(box)
+                End If
                 Exit For
             End If
         Next
