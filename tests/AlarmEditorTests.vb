@@ -14,16 +14,6 @@ Public Class AlarmEditorTests
         Return appSET.GetValue(key, value)
     End Function
 
-    ''' <summary>
-    ''' Menu, Add New Alarm, answering the name prompts in turn; returns the prompts seen.
-    ''' </summary>
-    Private Shared Function AddAlarm(ByVal settingsWindow As Form1, ParamArray answers() As String) As List(Of String)
-        Using dialogs As New Dialogs(answers)
-            settingsWindow.mnuALMadd.PerformClick()
-            Return dialogs.Seen
-        End Using
-    End Function
-
     <Fact>
     Public Sub AddNewAlarmTakesTheEditorsFieldsAndIsSavedListedAndSelected()
         StartFresh()
@@ -180,6 +170,63 @@ Public Class AlarmEditorTests
             settingsWindow.txtVISUALnotify.Text = New String("x"c, 115)
             Assert.Equal({"Alert"}, dialogs.Seen)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SoundIsBrowsedForPreviewedAndItsVolumeSetOnTheSlider()
+        StartFresh()
+        Dim ring As String = WriteWav("ring.wav", 0.5)
+        Using settingsWindow As Form1 = OpenSettings()
+            settingsWindow.ckSOUNDS.Checked = True
+            Using dialogs As New Dialogs() With {.Other = Dialogs.ChooseFile(ring)}
+                settingsWindow.btnSOUND.PerformClick()
+            End Using
+            Assert.Equal(ring, settingsWindow.txtSOUNDpath.Text)
+
+            settingsWindow.tbVOL.Value = 30
+            CallPrivate(settingsWindow.tbVOL, "OnScroll", EventArgs.Empty)
+            Assert.Equal("30 %", settingsWindow.lblVOL.Text)
+
+            Dim player As MM = PlayerOf(settingsWindow)
+            settingsWindow.btnSOUNDplay.PerformClick()
+            Assert.Equal("<", settingsWindow.btnSOUNDplay.Text)
+            Assert.True(player.IsPlaying)
+            settingsWindow.btnSOUNDplay.PerformClick()
+            Assert.Equal("4", settingsWindow.btnSOUNDplay.Text)
+            Assert.False(player.IsPlaying)
+
+            settingsWindow.btnSOUNDplay.PerformClick()
+            Assert.True(PumpUntil(Function() settingsWindow.btnSOUNDplay.Text = "4"), "back to 4 once the sound ends on its own")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaunchFileIsBrowsedFor()
+        StartFresh()
+        Dim script As String = IO.Path.Combine(ProgramFiles.Scratch, "run.sh")
+        File.WriteAllText(script, "")
+        Using settingsWindow As Form1 = OpenSettings()
+            settingsWindow.ckLAUNCH.Checked = True
+            Using dialogs As New Dialogs() With {.Other = Dialogs.ChooseFile(script)}
+                settingsWindow.btnLAUNCH.PerformClick()
+            End Using
+            Assert.Equal(script, settingsWindow.txtLAUNCH.Text)
+            Assert.True(settingsWindow.btnAPPLY.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheSettingsWindowStopsItsPreview()
+        StartFresh()
+        Dim settingsWindow As Form1 = OpenSettings()
+        settingsWindow.ckSOUNDS.Checked = True
+        settingsWindow.txtSOUNDpath.Text = Song()
+        settingsWindow.btnSOUNDplay.PerformClick()
+        Dim player As MM = PlayerOf(settingsWindow)
+        Assert.True(player.IsPlaying)
+
+        settingsWindow.Close()
+        Assert.False(player.IsPlaying)
     End Sub
 
 End Class

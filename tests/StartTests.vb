@@ -1,3 +1,5 @@
+Imports System.Globalization
+Imports System.IO
 Imports webTIMER.WebtimerApplication
 
 <Collection("webTIMER")>
@@ -18,6 +20,74 @@ Public Class StartTests
             Assert.Empty(settingsWindow.ComboBox1.Items)
             Assert.Equal("Choose Alarm", settingsWindow.ComboBox1.Text)
             context.exitContextMenuItem.PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SettingsWindowOpensOneAtATimeWithAClockIn12HourForm()
+        StartFresh()
+        Using context As New WebtimerAppContext()
+            context.showContextMenuItem.PerformClick()
+            CallPrivate(context, "NotifyIcon1_DoubleClick", context.NotifyIcon1, EventArgs.Empty)
+            Dim settingsWindow As Form1 = Application.OpenForms.OfType(Of Form1)().Single()
+            Assert.True(PumpUntil(Function() settingsWindow.lblTime.Text = Now.ToString("h:mm tt", CultureInfo.InvariantCulture), 3))
+
+            settingsWindow.Close()
+            context.showContextMenuItem.PerformClick()
+            Assert.NotSame(settingsWindow, Application.OpenForms.OfType(Of Form1)().Single())
+            context.exitContextMenuItem.PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsVersionAndDescriptionFromTheTrayTheAboutButtonAndTheMenu()
+        StartFresh()
+        Dim shown As New List(Of String)
+        Dim readAbout As Action(Of Form) =
+            Sub(box)
+                Dim about As frmABOUT = CType(box, frmABOUT)
+                CallPrivate(about.lblClose, "OnMouseHover", EventArgs.Empty)
+                Dim hovered As Drawing.Color = about.lblClose.ForeColor
+                CallPrivate(about.lblClose, "OnMouseLeave", EventArgs.Empty)
+                shown.Add(String.Join(" | ", about.lblVERnum.Text, about.txtDESCRIPTION.Text.Split("."c)(0), hovered.Name, about.lblClose.ForeColor.Name))
+                CallPrivate(about.lblClose, "OnClick", EventArgs.Empty)
+            End Sub
+        Using context As New WebtimerAppContext(), dialogs As New Dialogs() With {.Other = readAbout}
+            context.aboutContextMenuItem.PerformClick()
+            context.showContextMenuItem.PerformClick()
+            Dim settingsWindow As Form1 = Application.OpenForms.OfType(Of Form1)().Single()
+            settingsWindow.btnABOUT.PerformClick()
+            settingsWindow.mnuALMabout.PerformClick()
+            context.exitContextMenuItem.PerformClick()
+        End Using
+        Assert.Equal(Enumerable.Repeat("1.0 | webTIMER is an alarm clock that lives in the system tray | Black | Gainsboro", 3), shown)
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheSettingsWindowAndEndsTheProgram()
+        StartFresh()
+        Using context As New WebtimerAppContext()
+            Dim ended As Boolean = False
+            AddHandler context.ThreadExit, Sub() ended = True
+            context.showContextMenuItem.PerformClick()
+            context.exitContextMenuItem.PerformClick()
+            Assert.Empty(Application.OpenForms.OfType(Of Form1))
+            Assert.True(ended)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManifestIsWrittenBesideTheExecutableOnceAndThenButtonsTakeTheSystemStyle()
+        File.Delete(ProgramFiles.Manifest)
+        Dim xp As New XPstyle
+        Assert.True(xp.WriteManifestIfMissing(Application.ExecutablePath))
+        Assert.Contains("Microsoft.Windows.Common-Controls", File.ReadAllText(ProgramFiles.Manifest))
+        Assert.False(xp.WriteManifestIfMissing(Application.ExecutablePath))
+
+        StartFresh()
+        Using settingsWindow As Form1 = OpenSettings()
+            Assert.Equal(FlatStyle.System, settingsWindow.btnAPPLY.FlatStyle)
+            Assert.Equal(FlatStyle.System, settingsWindow.btnSOUNDplay.FlatStyle)
         End Using
     End Sub
 
