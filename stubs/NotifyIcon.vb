@@ -1,6 +1,9 @@
 ' Stand-in for HansBlomme.Windows.Forms.NotifyIcon, a tray icon with balloon tips that no package
 ' registry serves. It holds only the members webTIMER calls and hands each of them on to
 ' System.Windows.Forms.NotifyIcon.
+' For this host: Mono's NotifyIcon must not be left to its finalizer, which runs after the message
+' loop has ended and throws or hangs the exit, so its finalizer is suppressed. Disposing through the
+' container still removes the icon, and so does the X connection closing at exit.
 Namespace HansBlomme.Windows.Forms
     Public Class NotifyIcon
         Public Enum EBalloonIcon
@@ -14,6 +17,7 @@ Namespace HansBlomme.Windows.Forms
 
         Public Sub New(ByVal container As System.ComponentModel.IContainer)
             trayIcon = New System.Windows.Forms.NotifyIcon(container)
+            GC.SuppressFinalize(trayIcon)
             AddHandler trayIcon.Click, Sub(sender, e) RaiseEvent Click(Me, e)
             AddHandler trayIcon.DoubleClick, Sub(sender, e) RaiseEvent DoubleClick(Me, e)
         End Sub
