@@ -3,7 +3,9 @@
 ' System.Windows.Forms.NotifyIcon.
 ' For this host: Mono's NotifyIcon must not be left to its finalizer, which runs after the message
 ' loop has ended and throws or hangs the exit, so its finalizer is suppressed. Disposing through the
-' container still removes the icon, and so does the X connection closing at exit.
+' container still removes the icon, and so does the X connection closing at exit. Mono raises no
+' Click on the icon while another form of the program is open, but always raises MouseUp, so Click
+' is raised from a left-button MouseUp.
 Namespace HansBlomme.Windows.Forms
     Public Class NotifyIcon
         Public Enum EBalloonIcon
@@ -18,7 +20,7 @@ Namespace HansBlomme.Windows.Forms
         Public Sub New(ByVal container As System.ComponentModel.IContainer)
             trayIcon = New System.Windows.Forms.NotifyIcon(container)
             GC.SuppressFinalize(trayIcon)
-            AddHandler trayIcon.Click, Sub(sender, e) RaiseEvent Click(Me, e)
+            AddHandler trayIcon.MouseUp, Sub(sender, e) If e.Button = System.Windows.Forms.MouseButtons.Left Then RaiseEvent Click(Me, e)
             AddHandler trayIcon.DoubleClick, Sub(sender, e) RaiseEvent DoubleClick(Me, e)
         End Sub
 
