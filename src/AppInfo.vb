@@ -101,7 +101,7 @@ Public Class AppInfo
 #End Region
 
     Public Sub Dispose()
-        Dispose()
+        GC.SuppressFinalize(Me)
     End Sub
 
 End Class

@@ -61,6 +61,14 @@ Public Class StartTests
             context.exitContextMenuItem.PerformClick()
         End Using
         Assert.Equal(Enumerable.Repeat("1.0 | webTIMER is an alarm clock that lives in the system tray | Black | Gainsboro", 3), shown)
+        ' On a thread of its own, so that a Dispose that never returns fails this test, not the run.
+        Dim disposed As Boolean = False
+        Dim disposing As New Threading.Thread(Sub()
+                                                  Call New AppInfo().Dispose()
+                                                  disposed = True
+                                              End Sub) With {.IsBackground = True}
+        disposing.Start()
+        Assert.True(disposing.Join(5000) AndAlso disposed, "AppInfo.Dispose returned")
     End Sub
 
     <Fact>
