@@ -273,6 +273,7 @@ Public Class Settings
             Throw ex
         End Try
         xml = x
+        appSettingsElement = xml.SelectSingleNode("config")
         dirty = False
     End Sub
     Private Function CreateElement(ByVal aKey As String, ByVal aVal As String, ByVal sVal As String) As XmlElement

@@ -159,6 +159,15 @@ Public Class AlarmEditorTests
         Using settingsWindow As Form1 = OpenSettings()
             Assert.Equal({"Morning"}, settingsWindow.ComboBox1.Items.Cast(Of String))
         End Using
+
+        ' Abandoning changes goes back to the saved file, and later changes are made to it.
+        Dim appSET As Settings = Settings.GetManager()
+        appSET.Catagory = "alarms"
+        appSET.AddValue("alarm1", "nm", "Evening")
+        appSET.AbandonChanges()
+        Assert.Equal("Morning", appSET.GetValue("alarm1", "nm"))
+        appSET.AddValue("alarm2", "nm", "Gym")
+        Assert.Equal("Gym", appSET.GetValue("alarm2", "nm"))
     End Sub
 
     <Fact>
