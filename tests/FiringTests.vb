@@ -51,7 +51,11 @@ Public Class FiringTests
             settingsWindow.Close()
 
             Dim player As MM = PlayerOf(context)
-            Assert.True(PumpUntil(Function() player.IsPlaying, 65))
+            ' The tray's timer ticks until a second before the alarm's minute, then skips second 00.
+            Dim dueMinute As Date = due.Date.AddHours(due.Hour).AddMinutes(due.Minute)
+            PumpUntil(Function() Now >= dueMinute.AddSeconds(-1), 65)
+            Threading.Thread.Sleep(CInt(Math.Max(0, (dueMinute.AddSeconds(1.2) - Now).TotalMilliseconds)))
+            Assert.True(PumpUntil(Function() player.IsPlaying, 5))
             Assert.Equal(due.ToString("HH:mm"), Now.ToString("HH:mm"))
             Assert.Equal(sound, player.FileName)
             Dim device As Object = GetType(MM).GetField("player", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(player)

@@ -27,8 +27,8 @@ Public Class WebtimerAppContext
         'Timer1
         '
         Me.Timer1.Enabled = True
-        ' Alarms match only when a tick falls in second 00 of the minute. A tick that skips that
-        ' second raises nothing, and two ticks inside it raise the alarm twice.
+        ' Alarms are checked once a minute, at its first tick, so a tick that skips second 00
+        ' still raises them, and two ticks inside it raise them once.
         Me.Timer1.Interval = 1000
         '
         'NotifyIconContextMenu
@@ -135,6 +135,8 @@ Public Class WebtimerAppContext
     End Sub
 
     Dim MM As New MM()
+    ' The minute whose alarms have been checked; the one the program starts in is not checked.
+    Private lastMinute As Integer = Now.Minute
     ''' <summary>
     ''' Reads element alarm&lt;i&gt; from the "alarms" category. The flags S, v, L and sd go through
     ''' CBool, so a missing attribute (returned as "") throws.
@@ -270,7 +272,7 @@ Public Class WebtimerAppContext
         End If
         Dim Ch_str As String = Chour
         fulltime = Ch_str & ":" & CMinute2 & CAP
-        CurrentAlarmTime = Ch_str & ":" & CMinute2 & ":" & CseconsStr & CAP
+        CurrentAlarmTime = Ch_str & ":" & CMinute2 & ":00" & CAP
         Dim i As Integer = 1
         Dim il As Integer
         appSET.Catagory = "alarms"
@@ -279,10 +281,12 @@ Public Class WebtimerAppContext
         il = CInt(appSET.GetCatValue("count"))
 
 
+        Dim newMinute As Boolean = CMinute <> lastMinute
+        lastMinute = CMinute
         For i = 1 To il
             If AlarmDate(i) = True Then
 
-                If AlarmTime(i) = CurrentAlarmTime Then
+                If newMinute AndAlso AlarmTime(i) = CurrentAlarmTime Then
 
                     Alert(i)
                    
