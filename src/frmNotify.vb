@@ -37,9 +37,11 @@ Public Class frmNotify
     End Sub
 
     ''' <summary>
-    ''' Every close request is cancelled and turned into the fade-out.
+    ''' A user's close request is cancelled and turned into the fade-out. The end of the fade-out,
+    ''' application exit and Windows shutdown close the notice.
     ''' </summary>
-    Private Sub frmNotify_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmNotify_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If Opacity = 0 OrElse e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Timer1.Enabled = False
         Timer2.Enabled = True

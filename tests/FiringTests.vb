@@ -72,11 +72,14 @@ Public Class FiringTests
     <Fact>
     Public Sub NoticeFadesInHoldsAndFadesOutAndAClickClosesItEarly()
         Dim notice As New frmNotify
+        Dim closed As Boolean = False
+        AddHandler notice.FormClosed, Sub() closed = True
         notice.Show()
         Assert.Equal(0, notice.Opacity)
         Assert.True(PumpUntil(Function() notice.Opacity = 1, 3), "faded in")
         Assert.False(PumpUntil(Function() notice.IsDisposed, 2), "held")
-        Assert.True(PumpUntil(Function() notice.IsDisposed, 10), "faded out and closed")
+        Assert.True(PumpUntil(Function() notice.IsDisposed, 10), "faded out")
+        Assert.True(closed, "closed, not only disposed")
 
         Dim clicked As New frmNotify
         clicked.Show()
