@@ -31,9 +31,8 @@ Public Class XPstyle
         ' Keeps only the file name, e.g. "C:\apps\webTIMER.exe" gives "webTIMER.exe"; with no
         ' backslash, -1 + 1 is 0 and the whole string is kept.
         Dim AppExeName As String = FullAppExeNameAndPath.Substring(iPos, FullAppExeNameAndPath.Length - iPos)
-        ' The path is only a file name, so it resolves against the current directory, not the
-        ' executable's folder.
-        Dim WhereToCreateManifest As String = AppExeName + ".manifest"
+        ' The manifest sits beside the executable, whatever the current directory is.
+        Dim WhereToCreateManifest As String = FullAppExeNameAndPath.Substring(0, iPos) + AppExeName + ".manifest"
         If System.IO.File.Exists(WhereToCreateManifest) Then
             'file already exists do nothing
             Return False
