@@ -26,13 +26,8 @@ Public Class XPstyle
         'returns true if the file had to be written
         'false if the file already exists and does not needs to be written.
 
-        Dim iPos As Integer = FullAppExeNameAndPath.LastIndexOf("\")
-        iPos = iPos + 1
-        ' Keeps only the file name, e.g. "C:\apps\webTIMER.exe" gives "webTIMER.exe"; with no
-        ' backslash, -1 + 1 is 0 and the whole string is kept.
-        Dim AppExeName As String = FullAppExeNameAndPath.Substring(iPos, FullAppExeNameAndPath.Length - iPos)
         ' The manifest sits beside the executable, whatever the current directory is.
-        Dim WhereToCreateManifest As String = FullAppExeNameAndPath.Substring(0, iPos) + AppExeName + ".manifest"
+        Dim WhereToCreateManifest As String = FullAppExeNameAndPath + ".manifest"
         If System.IO.File.Exists(WhereToCreateManifest) Then
             'file already exists do nothing
             Return False

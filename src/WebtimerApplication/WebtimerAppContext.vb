@@ -235,16 +235,14 @@ Public Class WebtimerAppContext
         Dim fulltime As String
         Dim CurrentAlarmTime As String
         Dim CMinute2 As String
-        ' TimeOfDay carries no date; only the hour, minute and second are used.
+        ' TimeOfDay carries no date; only the hour and minute are used.
         DateTime = TimeOfDay()
 
         Dim Chour As Integer
         Dim CMinute As Integer
-        Dim CSeconds As Integer
         Dim CAP As String
         Chour = DateTime.Hour
         CMinute = DateTime.Minute
-        CSeconds = DateTime.Second
 
         If CMinute < 10 Then
             CMinute2 = "0" & CMinute
@@ -263,12 +261,6 @@ Public Class WebtimerAppContext
         Else
             CAP = " AM"
 
-        End If
-        Dim CseconsStr As String
-        If CSeconds < 10 Then
-            CseconsStr = "0" & CSeconds
-        Else
-            CseconsStr = CSeconds
         End If
         Dim Ch_str As String = Chour
         fulltime = Ch_str & ":" & CMinute2 & CAP
