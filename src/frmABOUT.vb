@@ -29,6 +29,6 @@ Public Class frmABOUT
     End Sub
 
     Private Sub lblClose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblClose.MouseLeave
-        lblClose.ForeColor = Color.GAINSBORO
+        lblClose.ForeColor = Color.Gainsboro
     End Sub
 End Class
