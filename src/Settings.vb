@@ -190,7 +190,6 @@ Public Class Settings
         If CatExists = True Then
             If Me.KeyExists(aKey) = True Then
                 Dim keyElement As XmlElement = Me.GetElement(aKey)
-                Dim Val As String = Me.GetValue(aKey, aVal)
                 If Me.ValueExists(aKey, aVal, newValue) = True Then Exit Sub
                 keyElement.SetAttribute(aVal, newValue.Trim)
                 dirty = True

@@ -232,7 +232,6 @@ Public Class WebtimerAppContext
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
         Dim DateTime As DateTime
-        Dim fulltime As String
         Dim CurrentAlarmTime As String
         Dim CMinute2 As String
         ' TimeOfDay carries no date; only the hour and minute are used.
@@ -263,7 +262,6 @@ Public Class WebtimerAppContext
 
         End If
         Dim Ch_str As String = Chour
-        fulltime = Ch_str & ":" & CMinute2 & CAP
         CurrentAlarmTime = Ch_str & ":" & CMinute2 & ":00" & CAP
         Dim i As Integer = 1
         Dim il As Integer
