@@ -227,7 +227,7 @@ Public Class WebtimerAppContext
     End Function
     ''' <summary>
     ''' Converts to 12-hour time: hour 0 becomes 12 AM, 12 stays 12 PM, and 13 to 23 become 1 to 11
-    ''' PM. For example, 00:05:07 becomes "12:05:07 AM".
+    ''' PM. For example, 00:05:07 becomes "12:05:00 AM", the form AlarmTime builds.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
