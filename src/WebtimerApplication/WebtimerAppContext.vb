@@ -274,9 +274,9 @@ Public Class WebtimerAppContext
         Dim newMinute As Boolean = CMinute <> lastMinute
         lastMinute = CMinute
         For i = 1 To il
-            If AlarmDate(i) = True Then
+            If newMinute AndAlso AlarmDate(i) = True Then
 
-                If newMinute AndAlso AlarmTime(i) = CurrentAlarmTime Then
+                If AlarmTime(i) = CurrentAlarmTime Then
 
                     Alert(i)
                    
